@@ -1,0 +1,134 @@
+''' <summary>
+''' The rules, branches and error paths that the jobs rest on.
+''' </summary>
+Public Class RuleTests
+
+    <Fact>
+    Public Sub StartingLevelAndLevelTableFollowThePictureSize()
+        ' Width, height, slider maximum, starting level and its cells; a level of the table and its cells.
+        For Each row As Integer() In {({500, 400, 11, 4, 10000, 11, 200000}), ({400, 300, 11, 4, 10000, 11, 120000}),
+                                      ({200, 125, 9, 4, 12500, 0, 2500}), ({100, 50, 9, 9, 5000, 2, 1500})}
+            Using form As ResizerForm = Loaded(row(0), row(1))
+                Dim slider As TrackBar = Part(form, "QualityTrackBar")
+                Assert.Equal({row(2), row(3), row(4)}, {slider.Maximum, slider.Value, Part(form, "_colorCount")})
+                slider.Value = row(5)
+                Assert.Equal(row(6), Part(form, "_colorCount"))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PreviewEstimatesFileSizeAndWaitingTime()
+        Using form As ResizerForm = Loaded(400, 300)
+            Assert.Equal("115 x 87 (10005 pixels)", Part(form, "ResultInfo").Text)
+            Assert.Equal("reduced file size would have been: 117 KB", Part(form, "FileSizeLabel").Text)
+            Assert.Equal("(2 times longer waiting time for cells coloring)", Part(form, "PixelCountLabel").Text)
+            Part(form, "QualityTrackBar").Value = 0
+            Assert.Equal("(you are safe to use high color level for small bitmaps)", Part(form, "PixelCountLabel").Text)
+        End Using
+    End Sub
+
+    Private Shared Function Filtered(ByVal form As ResizerForm) As Color
+        Dim bitmap As New Bitmap(1, 1)
+        bitmap.SetPixel(0, 0, Color.FromArgb(100, 50, 20))
+        Dim result As Bitmap = form.ApplyFilter(bitmap)
+        Assert.Same(bitmap, result)
+        Return Color.FromArgb(result.GetPixel(0, 0).ToArgb())
+    End Function
+
+    <Fact>
+    Public Sub ApplyFilterTintsAndReducesByFormat()
+        Using form As ResizerForm = Shown()
+            Assert.Equal(Color.FromArgb(100, 50, 20), Filtered(form))
+            Part(form, "GrayscaleRadio").Checked = True
+            Assert.Equal(Color.FromArgb(82, 73, 57), Filtered(form))
+            Answering(Sub() Part(form, "XlsRadio").Checked = True)
+            Assert.Equal(Color.FromArgb(81, 72, 57), Filtered(form))
+            Part(form, "MonochromeRadio").Checked = True
+            Assert.Equal(Color.FromArgb(62, 62, 62), Filtered(form))
+            Part(form, "ColorRadio").Checked = True
+            Assert.Equal(Color.FromArgb(96, 32, 0), Filtered(form))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FilterRadiosSwitchOncePerClickFromEachTint()
+        Using form As ResizerForm = Loaded(4, 3)
+            Part(form, "GrayscaleRadio").Checked = True
+            Assert.Equal(Color.FromArgb(82, 73, 57), JobTests.PreviewPixel(form))
+            Part(form, "MonochromeRadio").Checked = True
+            Assert.Equal(Color.FromArgb(62, 62, 62), JobTests.PreviewPixel(form))
+            Part(form, "GrayscaleRadio").Checked = True
+            Part(form, "ColorRadio").Checked = True
+            Assert.Equal(Color.FromArgb(100, 50, 20), JobTests.PreviewPixel(form))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Numbers are taken from 0 up, each extension apart; the .xls book has the nearest colours of
+    ''' its palette.
+    ''' </summary>
+    <Fact>
+    Public Sub DrawTakesTheLowestFreeNumberOfItsExtension()
+        RemoveArt()
+        For Each name As String In {"Excel Art 0000.xlsx", "Excel Art 0001.xlsx", "Excel Art 0003.xlsx", "Excel Art 0000.xls"}
+            IO.File.WriteAllText(IO.Path.Combine(Folder, name), "")
+        Next
+        Using form As ResizerForm = Loaded(3, 2)
+            Assert.Equal("Excel Art 0002.xlsx", form.GetType().GetMethod("GetFreeFileName", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {Folder}))
+            Answering(Sub() Part(form, "XlsRadio").Checked = True)
+            Click(form, "ActionButton")
+            Dim preview As Bitmap = Part(form, "ResultPicture").Image
+            Using stream As IO.Stream = IO.File.OpenRead(IO.Path.Combine(Folder, "Excel Art 0001.xls"))
+                Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook(stream)
+                For x As Integer = 0 To 2
+                    Dim pixel As Color = preview.GetPixel(x, 1)
+                    Dim nearest As Short = book.GetCustomPalette().FindSimilarColor(pixel.R, pixel.G, pixel.B).Indexed
+                    Assert.Equal(nearest, book.GetSheetAt(0).GetRow(1).GetCell(x).CellStyle.FillForegroundColor)
+                Next
+            End Using
+        End Using
+        RemoveArt()
+    End Sub
+
+    <Fact>
+    Public Sub DrawAboveTheStartingLevelOnlyWarns()
+        RemoveArt()
+        Using form As ResizerForm = Loaded(400, 300)
+            Part(form, "QualityTrackBar").Value = 5
+            Assert.Equal({"Raising color will increase processing time"}, Click(form, "ActionButton"))
+        End Using
+        Assert.Empty(IO.Directory.GetFiles(Folder, "Excel Art *"))
+    End Sub
+
+    <Fact>
+    Public Sub AFileThatIsNoPictureIsRefused()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "nopicture.png")
+        IO.File.WriteAllText(path, "no picture")
+        Using form As ResizerForm = Shown()
+            Assert.Equal({"Please select a picture file", "Cannot load the selected image"}, Click(form, "OpenButton", path))
+            Assert.Null(Part(form, "SourcePicture").Image)
+            Assert.False(Part(form, "ActionButton").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AboutDialogTitleFollowsTheLanguageAndTheLinkCloses()
+        Dim forms As Object = GetType(ResizerForm).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim mode As DisplayMode = Part(forms, "DisplayMode")
+        Dim titles As New List(Of String)
+        For Each lang As Integer In {1, 2, 3}
+            mode.Lang = lang
+            Using dialog As New AboutDialog()
+                Answering(Sub() dialog.ShowDialog(), other:=
+                    Sub(shown)
+                        titles.Add(Part(shown, "TitleLabel").Text)
+                        Raise(Part(shown, "LinkWebsite"), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+                    End Sub)
+            End Using
+        Next
+        mode.Lang = 0
+        Assert.Equal({"Excel Art", "Excel アート", "Excel 艺术画"}, titles)
+    End Sub
+
+End Class
