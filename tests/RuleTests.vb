@@ -54,13 +54,17 @@ Public Class RuleTests
     <Fact>
     Public Sub FilterRadiosSwitchOncePerClickFromEachTint()
         Using form As ResizerForm = Loaded(4, 3)
-            Part(form, "GrayscaleRadio").Checked = True
-            Assert.Equal(Color.FromArgb(82, 73, 57), JobTests.PreviewPixel(form))
-            Part(form, "MonochromeRadio").Checked = True
-            Assert.Equal(Color.FromArgb(62, 62, 62), JobTests.PreviewPixel(form))
-            Part(form, "GrayscaleRadio").Checked = True
-            Part(form, "ColorRadio").Checked = True
-            Assert.Equal(Color.FromArgb(100, 50, 20), JobTests.PreviewPixel(form))
+            ' DrawResult paints the preview at once, so each redraw counts one paint.
+            Dim paints As Integer = 0
+            AddHandler CType(Part(form, "ResultPicture"), PictureBox).Paint, Sub() paints += 1
+            ' The job's test takes the other three switches.
+            For Each change As Object() In {({"GrayscaleRadio", Color.FromArgb(82, 73, 57)}), ({"MonochromeRadio", Color.FromArgb(62, 62, 62)}),
+                                            ({"ColorRadio", Color.FromArgb(100, 50, 20)})}
+                paints = 0
+                Part(form, change(0)).Checked = True
+                Assert.Equal(change(1), JobTests.PreviewPixel(form))
+                Assert.Equal(1, paints)
+            Next
         End Using
     End Sub
 
