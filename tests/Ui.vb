@@ -7,9 +7,9 @@ Friend Module Ui
     Friend ReadOnly Folder As String = IO.Path.GetDirectoryName(GetType(ResizerForm).Assembly.Location)
 
     ''' <summary>
-    ''' Runs action while each modal window it opens is answered: a file dialog gets file (or is
-    ''' cancelled without one), a message box gets its first button, and any other window is handed to
-    ''' other, which closes it. Returns the windows' captions in the order they opened.
+    ''' Runs action while each modal window it opens is answered: a file dialog opens file, a message
+    ''' box gets its first button, and any other window is handed to other, which closes it. Returns
+    ''' the windows' captions in the order they opened.
     ''' </summary>
     Friend Function Answering(ByVal action As Action, Optional ByVal file As String = Nothing, Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
         Dim captions As New List(Of String)
@@ -22,12 +22,8 @@ Friend Module Ui
                 captions.Add(window.Text)
                 Dim controls As List(Of Control) = AllControls(window)
                 If window.GetType().Name = "DialogForm" Then
-                    If file Is Nothing Then
-                        window.DialogResult = DialogResult.Cancel
-                    Else
-                        controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                        controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
-                    End If
+                    controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                    controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
                 ElseIf window.GetType().Name = "MessageBoxForm" Then
                     controls.OfType(Of Button)().First().PerformClick()
                 Else
