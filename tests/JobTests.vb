@@ -149,13 +149,13 @@ Public Class JobTests
     Public Sub DonateShowsTheAboutDialogThatAClickCloses()
         Dim texts As New List(Of String)
         Using form As ResizerForm = Shown()
-            Answering(Sub() Part(form, "AboutMenuItem").PerformClick(), other:=
+            Assert.Equal({""}, Answering(Sub() Part(form, "AboutMenuItem").PerformClick(), other:=
                 Sub(dialog)
                     For Each name As String In {"TitleLabel", "VersionLabel", "CopyrightLabel"}
                         texts.Add(Part(dialog, name).Text)
                     Next
                     Raise(Part(dialog, "VersionLabel"), "OnClick", EventArgs.Empty)
-                End Sub)
+                End Sub))
         End Using
         Dim version As Version = GetType(ResizerForm).Assembly.GetName().Version
         Assert.Equal({"Excel 艺术画", "version " & version.Major & "." & version.Minor & "." & version.Build, "Copyright © 2011"}, texts)

@@ -107,19 +107,25 @@ Public Class RuleTests
         End Using
     End Sub
 
+    ''' <summary>Each language's dialog is closed another way: the website link, a key, a mouse press.</summary>
     <Fact>
-    Public Sub AboutDialogTitleFollowsTheLanguageAndTheLinkCloses()
+    Public Sub AboutDialogTitleFollowsTheLanguageAndClosesOnLinkKeyOrMouse()
         Dim forms As Object = GetType(ResizerForm).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
         Dim mode As DisplayMode = Part(forms, "DisplayMode")
+        Dim closers As New List(Of Action(Of Form)) From {
+            Sub(shown) Raise(Part(shown, "LinkWebsite"), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing)),
+            Sub(shown) Raise(shown, "OnKeyDown", New KeyEventArgs(Keys.A)),
+            Sub(shown) Raise(shown, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))}
         Dim titles As New List(Of String)
-        For Each lang As Integer In {1, 2, 3}
+        For lang As Integer = 1 To 3
             mode.Lang = lang
+            Dim closer As Action(Of Form) = closers(lang - 1)
             Using dialog As New AboutDialog()
-                Answering(Sub() dialog.ShowDialog(), other:=
+                Assert.Equal({""}, Answering(Sub() dialog.ShowDialog(), other:=
                     Sub(shown)
                         titles.Add(Part(shown, "TitleLabel").Text)
-                        Raise(Part(shown, "LinkWebsite"), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
-                    End Sub)
+                        closer(shown)
+                    End Sub))
             End Using
         Next
         mode.Lang = 0

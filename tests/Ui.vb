@@ -8,11 +8,12 @@ Friend Module Ui
 
     ''' <summary>
     ''' Runs action while each modal window it opens is answered: a file dialog opens file, a message
-    ''' box gets its first button, and any other window is handed to other, which closes it. Returns
-    ''' the windows' captions in the order they opened.
+    ''' box gets its first button, and any other window is handed to other, which should close it (else
+    ''' "left open" is noted). Returns the windows' captions in the order they opened.
     ''' </summary>
     Friend Function Answering(ByVal action As Action, Optional ByVal file As String = Nothing, Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
         Dim captions As New List(Of String)
+        Dim handed As Form = Nothing
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
@@ -26,7 +27,11 @@ Friend Module Ui
                     controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
                 ElseIf window.GetType().Name = "MessageBoxForm" Then
                     controls.OfType(Of Button)().First().PerformClick()
+                ElseIf window Is handed Then
+                    captions.Add("left open")
+                    window.DialogResult = DialogResult.Cancel
                 Else
+                    handed = window
                     other(window)
                 End If
                 timer.Start()
