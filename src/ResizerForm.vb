@@ -105,7 +105,9 @@ Public Class ResizerForm
 
             Try
                 'Load image to pictureBox
+                Dim previousImage As Image = Me.SourcePicture.Image
                 Me.SourcePicture.Image = Image.FromFile(ImageDialog.FileName)
+                If Not previousImage Is Nothing Then previousImage.Dispose()
                 Me.SourcePicture.Refresh()
                 Me.ActionButton.Enabled = True
                 Me.ColorRadio.Enabled = True
@@ -339,7 +341,9 @@ Public Class ResizerForm
         ' ApplyFilter works on the resized copy, so the source picture is never tinted.
         resized = ApplyFilter(resized)
 
+        Dim previousPreview As Image = Me.ResultPicture.Image
         Me.ResultPicture.Image = resized
+        If Not previousPreview Is Nothing Then previousPreview.Dispose()
         Me.ResultPicture.Refresh()
         Me.ShowResultSize()
 
@@ -784,6 +788,8 @@ Public Class ResizerForm
             Finally
                 ImageDialog.InitialDirectory = pPath
             End Try
+        Else
+            ImageDialog.InitialDirectory = pPath
         End If
 
     End Sub
@@ -822,6 +828,7 @@ Public Class ResizerForm
         Dim rect As Rectangle = New Rectangle(0, 0, Me.BottomPanel.Width, Me.BottomPanel.Height)
         Dim gbrush As System.Drawing.Drawing2D.LinearGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, Color.Lavender, Color.FromArgb(0, 68, 120), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
         e.Graphics.FillRectangle(gbrush, rect)
+        gbrush.Dispose()
     End Sub
 
     ''' <summary>
