@@ -45,7 +45,7 @@ Partial Class ResizerForm
         Me.BottomPanel = New System.Windows.Forms.Panel
         Me.XlsRadio = New System.Windows.Forms.RadioButton
         Me.BitmapRadio = New System.Windows.Forms.RadioButton
-        Me.HomeLink = New System.Windows.Forms.Label
+        Me.FolderLink = New System.Windows.Forms.Label
         Me.MainMenu = New System.Windows.Forms.MenuStrip
         Me.FileMenu = New System.Windows.Forms.ToolStripMenuItem
         Me.OpenMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -53,13 +53,13 @@ Partial Class ResizerForm
         Me.FileSeparator = New System.Windows.Forms.ToolStripSeparator
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.HelpMenu = New System.Windows.Forms.ToolStripMenuItem
-        Me.WebsiteMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ContactMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ManualMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.VersionHistoryMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.AboutPageMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.MoreSoftwareMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.HelpSeparator = New System.Windows.Forms.ToolStripSeparator
         Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.HeaderPanel = New System.Windows.Forms.Panel
-        Me.SiteLink = New System.Windows.Forms.Label
+        Me.MailLink = New System.Windows.Forms.Label
         Me.Subtitle = New System.Windows.Forms.Label
         Me.HeaderLabel = New System.Windows.Forms.Label
         Me.LogoPicture = New System.Windows.Forms.PictureBox
@@ -351,7 +351,7 @@ Partial Class ResizerForm
         Me.BottomPanel.BackColor = System.Drawing.Color.Lavender
         Me.BottomPanel.Controls.Add(Me.XlsRadio)
         Me.BottomPanel.Controls.Add(Me.BitmapRadio)
-        Me.BottomPanel.Controls.Add(Me.HomeLink)
+        Me.BottomPanel.Controls.Add(Me.FolderLink)
         Me.BottomPanel.Controls.Add(Me.ActionButton)
         Me.BottomPanel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.BottomPanel.Location = New System.Drawing.Point(0, 581)
@@ -388,19 +388,19 @@ Partial Class ResizerForm
         Me.BitmapRadio.Text = "Use XLS format"
         Me.BitmapRadio.UseVisualStyleBackColor = False
         '
-        'HomeLink
+        'FolderLink
         '
-        Me.HomeLink.AutoSize = True
-        Me.HomeLink.BackColor = System.Drawing.Color.Transparent
-        Me.HomeLink.Font = New System.Drawing.Font("Verdana", 10.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle))
-        Me.HomeLink.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(120, Byte), Integer))
-        Me.HomeLink.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.HomeLink.Location = New System.Drawing.Point(18, 37)
-        Me.HomeLink.Name = "folderLbl"
-        Me.HomeLink.Size = New System.Drawing.Size(160, 21)
-        Me.HomeLink.TabIndex = 101
-        Me.HomeLink.Text = "Click here to open folder"
-        Me.HomeLink.UseCompatibleTextRendering = True
+        Me.FolderLink.AutoSize = True
+        Me.FolderLink.BackColor = System.Drawing.Color.Transparent
+        Me.FolderLink.Font = New System.Drawing.Font("Verdana", 10.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle))
+        Me.FolderLink.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(120, Byte), Integer))
+        Me.FolderLink.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.FolderLink.Location = New System.Drawing.Point(18, 37)
+        Me.FolderLink.Name = "folderLbl"
+        Me.FolderLink.Size = New System.Drawing.Size(160, 21)
+        Me.FolderLink.TabIndex = 101
+        Me.FolderLink.Text = "Click here to open folder"
+        Me.FolderLink.UseCompatibleTextRendering = True
         '
         'MainMenu
         '
@@ -446,28 +446,28 @@ Partial Class ResizerForm
         '
         'HelpMenu
         '
-        Me.HelpMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.WebsiteMenuItem, Me.ContactMenuItem, Me.ManualMenuItem, Me.HelpSeparator, Me.AboutMenuItem})
+        Me.HelpMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.VersionHistoryMenuItem, Me.AboutPageMenuItem, Me.MoreSoftwareMenuItem, Me.HelpSeparator, Me.AboutMenuItem})
         Me.HelpMenu.Name = "helpMenu"
         Me.HelpMenu.Size = New System.Drawing.Size(48, 21)
         Me.HelpMenu.Text = "Help"
         '
-        'WebsiteMenuItem
+        'VersionHistoryMenuItem
         '
-        Me.WebsiteMenuItem.Name = "infoToolStripMenuItem"
-        Me.WebsiteMenuItem.Size = New System.Drawing.Size(197, 22)
-        Me.WebsiteMenuItem.Text = "Version History"
+        Me.VersionHistoryMenuItem.Name = "infoToolStripMenuItem"
+        Me.VersionHistoryMenuItem.Size = New System.Drawing.Size(197, 22)
+        Me.VersionHistoryMenuItem.Text = "Version History"
         '
-        'ContactMenuItem
+        'AboutPageMenuItem
         '
-        Me.ContactMenuItem.Name = "aboutToolStripMenuItem"
-        Me.ContactMenuItem.Size = New System.Drawing.Size(197, 22)
-        Me.ContactMenuItem.Text = "About..."
+        Me.AboutPageMenuItem.Name = "aboutToolStripMenuItem"
+        Me.AboutPageMenuItem.Size = New System.Drawing.Size(197, 22)
+        Me.AboutPageMenuItem.Text = "About..."
         '
-        'ManualMenuItem
+        'MoreSoftwareMenuItem
         '
-        Me.ManualMenuItem.Name = "moreSoftwareToolStripMenuItem"
-        Me.ManualMenuItem.Size = New System.Drawing.Size(197, 22)
-        Me.ManualMenuItem.Text = "More Software"
+        Me.MoreSoftwareMenuItem.Name = "moreSoftwareToolStripMenuItem"
+        Me.MoreSoftwareMenuItem.Size = New System.Drawing.Size(197, 22)
+        Me.MoreSoftwareMenuItem.Text = "More Software"
         '
         'HelpSeparator
         '
@@ -483,7 +483,7 @@ Partial Class ResizerForm
         'HeaderPanel
         '
         Me.HeaderPanel.BackColor = System.Drawing.Color.White
-        Me.HeaderPanel.Controls.Add(Me.SiteLink)
+        Me.HeaderPanel.Controls.Add(Me.MailLink)
         Me.HeaderPanel.Controls.Add(Me.Subtitle)
         Me.HeaderPanel.Controls.Add(Me.HeaderLabel)
         Me.HeaderPanel.Controls.Add(Me.LogoPicture)
@@ -494,19 +494,19 @@ Partial Class ResizerForm
         Me.HeaderPanel.Size = New System.Drawing.Size(648, 75)
         Me.HeaderPanel.TabIndex = 0
         '
-        'SiteLink
+        'MailLink
         '
-        Me.SiteLink.AutoEllipsis = True
-        Me.SiteLink.Font = New System.Drawing.Font("Verdana", 8.0!)
-        Me.SiteLink.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(120, Byte), Integer))
-        Me.SiteLink.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.SiteLink.Location = New System.Drawing.Point(446, 54)
-        Me.SiteLink.Name = "signature"
-        Me.SiteLink.Size = New System.Drawing.Size(195, 18)
-        Me.SiteLink.TabIndex = 115
-        Me.SiteLink.Text = "e-mail: info@contact.example"
-        Me.SiteLink.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.SiteLink.UseCompatibleTextRendering = True
+        Me.MailLink.AutoEllipsis = True
+        Me.MailLink.Font = New System.Drawing.Font("Verdana", 8.0!)
+        Me.MailLink.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(120, Byte), Integer))
+        Me.MailLink.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.MailLink.Location = New System.Drawing.Point(446, 54)
+        Me.MailLink.Name = "signature"
+        Me.MailLink.Size = New System.Drawing.Size(195, 18)
+        Me.MailLink.TabIndex = 115
+        Me.MailLink.Text = "e-mail: info@contact.example"
+        Me.MailLink.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.MailLink.UseCompatibleTextRendering = True
         '
         'Subtitle
         '
@@ -593,7 +593,7 @@ Partial Class ResizerForm
     Friend WithEvents ResultPicture As System.Windows.Forms.PictureBox
     Friend WithEvents SourcePicture As System.Windows.Forms.PictureBox
     Friend WithEvents BottomPanel As System.Windows.Forms.Panel
-    Friend WithEvents HomeLink As System.Windows.Forms.Label
+    Friend WithEvents FolderLink As System.Windows.Forms.Label
     Friend WithEvents Subtitle As System.Windows.Forms.Label
     Friend WithEvents LogoPicture As System.Windows.Forms.PictureBox
     Friend WithEvents BackgroundPanel As System.Windows.Forms.Panel
@@ -610,8 +610,8 @@ Partial Class ResizerForm
     Friend WithEvents HelpMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContactMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents WebsiteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutPageMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VersionHistoryMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HeaderPanel As System.Windows.Forms.Panel
     Friend WithEvents HeaderLabel As System.Windows.Forms.Label
@@ -619,9 +619,9 @@ Partial Class ResizerForm
     Friend WithEvents ModeLabel As System.Windows.Forms.Label
     Friend WithEvents OpenFolderMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FileSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ManualMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoreSoftwareMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HelpSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents SiteLink As System.Windows.Forms.Label
+    Friend WithEvents MailLink As System.Windows.Forms.Label
     Friend WithEvents XlsRadio As System.Windows.Forms.RadioButton
     Friend WithEvents BitmapRadio As System.Windows.Forms.RadioButton
     Friend WithEvents GrayscaleRadio As System.Windows.Forms.RadioButton

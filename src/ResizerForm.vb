@@ -49,7 +49,7 @@ Public Class ResizerForm
                 Me.HeaderLabel.Left = Me.HeaderLabel.Left - 80
                 Me.Subtitle.Left = Me.Subtitle.Left - 30
                 title = "over 95% success rate for converting JPEG to Bitmap"
-                Me.SiteLink.Text = "100% success rate for GIF, PNG & TIF images"
+                Me.MailLink.Text = "100% success rate for GIF, PNG & TIF images"
             Case Else
                 title = "Create amazing digital art in Excel"
         End Select
@@ -715,7 +715,7 @@ Public Class ResizerForm
         End Try
     End Sub
 
-    Private Sub HomeLink_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HomeLink.Click
+    Private Sub FolderLink_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderLink.Click
 
         '/************* Open Folder ******************
         Try
@@ -725,20 +725,20 @@ Public Class ResizerForm
 
     End Sub
 
-    Private Sub HomeLink_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles HomeLink.MouseEnter
-        Me.HomeLink.ForeColor = Color.FromArgb(0, 98, 200)
+    Private Sub FolderLink_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderLink.MouseEnter
+        Me.FolderLink.ForeColor = Color.FromArgb(0, 98, 200)
         Me.Cursor = Cursors.Hand
     End Sub
 
     ''' <summary>
     ''' Restores the colour set in the designer.
     ''' </summary>
-    Private Sub HomeLink_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles HomeLink.MouseLeave
-        Me.HomeLink.ForeColor = Color.FromArgb(0, 68, 120)
+    Private Sub FolderLink_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles FolderLink.MouseLeave
+        Me.FolderLink.ForeColor = Color.FromArgb(0, 68, 120)
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub SiteLink_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SiteLink.Click
+    Private Sub MailLink_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MailLink.Click
 
         Try
             System.Diagnostics.Process.Start("mailto:info@contact.example")
@@ -747,13 +747,13 @@ Public Class ResizerForm
 
     End Sub
 
-    Private Sub SiteLink_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles SiteLink.MouseEnter
-        Me.SiteLink.ForeColor = Color.FromArgb(0, 98, 200)
+    Private Sub MailLink_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MailLink.MouseEnter
+        Me.MailLink.ForeColor = Color.FromArgb(0, 98, 200)
         Me.Cursor = Cursors.Hand
     End Sub
 
-    Private Sub SiteLink_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles SiteLink.MouseLeave
-        Me.SiteLink.ForeColor = Color.FromArgb(0, 68, 120)
+    Private Sub MailLink_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MailLink.MouseLeave
+        Me.MailLink.ForeColor = Color.FromArgb(0, 68, 120)
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -800,7 +800,7 @@ Public Class ResizerForm
         dialog.Dispose()
     End Sub
 
-    Private Sub WebsiteMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebsiteMenuItem.Click
+    Private Sub VersionHistoryMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles VersionHistoryMenuItem.Click
         Try
             System.Diagnostics.Process.Start("http://www.software.example/excelart/version_history.htm")
         Catch
@@ -808,7 +808,7 @@ Public Class ResizerForm
         End Try
     End Sub
 
-    Private Sub ContactMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContactMenuItem.Click
+    Private Sub AboutPageMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutPageMenuItem.Click
         Try
             System.Diagnostics.Process.Start("http://www.software.example/excelart/")
         Catch
@@ -816,7 +816,7 @@ Public Class ResizerForm
         End Try
     End Sub
 
-    Private Sub ManualMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ManualMenuItem.Click
+    Private Sub MoreSoftwareMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoreSoftwareMenuItem.Click
         Try
             System.Diagnostics.Process.Start("http://www.software.example/excelart/other_software.htm")
         Catch

@@ -116,11 +116,11 @@ Public Class JobTests
     Public Sub MenuItemsAndLinksHandTheirTargetToTheOpener()
         Using form As ResizerForm = Shown()
             Assert.Equal({"Operation to open folder failed"}, Click(form, "OpenFolderMenuItem"))
-            Assert.Equal({"Error Lauching Version History"}, Click(form, "WebsiteMenuItem"))
-            Assert.Equal({"Error Lauching About"}, Click(form, "ContactMenuItem"))
-            Assert.Equal({"Error Lauching other software page"}, Click(form, "ManualMenuItem"))
-            Assert.Empty(Answering(Sub() Raise(Part(form, "HomeLink"), "OnClick", EventArgs.Empty)))
-            Assert.Empty(Answering(Sub() Raise(Part(form, "SiteLink"), "OnClick", EventArgs.Empty)))
+            Assert.Equal({"Error Lauching Version History"}, Click(form, "VersionHistoryMenuItem"))
+            Assert.Equal({"Error Lauching About"}, Click(form, "AboutPageMenuItem"))
+            Assert.Equal({"Error Lauching other software page"}, Click(form, "MoreSoftwareMenuItem"))
+            Assert.Empty(Answering(Sub() Raise(Part(form, "FolderLink"), "OnClick", EventArgs.Empty)))
+            Assert.Empty(Answering(Sub() Raise(Part(form, "MailLink"), "OnClick", EventArgs.Empty)))
         End Using
     End Sub
 
@@ -164,7 +164,7 @@ Public Class JobTests
     <Fact>
     Public Sub HeaderLinksLightenUnderTheMouse()
         Using form As ResizerForm = Shown()
-            For Each name As String In {"HomeLink", "SiteLink"}
+            For Each name As String In {"FolderLink", "MailLink"}
                 Dim link As Label = Part(form, name)
                 Raise(link, "OnMouseEnter", EventArgs.Empty)
                 Assert.Equal(Color.FromArgb(0, 98, 200), link.ForeColor)
