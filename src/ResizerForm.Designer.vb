@@ -26,8 +26,8 @@ Partial Class ResizerForm
         Me.ActionButton = New System.Windows.Forms.Button
         Me.MainLayout = New System.Windows.Forms.TableLayoutPanel
         Me.OptionsPanel = New System.Windows.Forms.Panel
+        Me.SepiaRadio = New System.Windows.Forms.RadioButton
         Me.GrayscaleRadio = New System.Windows.Forms.RadioButton
-        Me.MonochromeRadio = New System.Windows.Forms.RadioButton
         Me.ColorRadio = New System.Windows.Forms.RadioButton
         Me.ModeLabel = New System.Windows.Forms.Label
         Me.AccentPanel = New System.Windows.Forms.Panel
@@ -44,7 +44,7 @@ Partial Class ResizerForm
         Me.ResultInfo = New System.Windows.Forms.Label
         Me.BottomPanel = New System.Windows.Forms.Panel
         Me.XlsRadio = New System.Windows.Forms.RadioButton
-        Me.BitmapRadio = New System.Windows.Forms.RadioButton
+        Me.XlsxRadio = New System.Windows.Forms.RadioButton
         Me.FolderLink = New System.Windows.Forms.Label
         Me.MainMenu = New System.Windows.Forms.MenuStrip
         Me.FileMenu = New System.Windows.Forms.ToolStripMenuItem
@@ -127,8 +127,8 @@ Partial Class ResizerForm
         'OptionsPanel
         '
         Me.OptionsPanel.BackColor = System.Drawing.Color.Lavender
+        Me.OptionsPanel.Controls.Add(Me.SepiaRadio)
         Me.OptionsPanel.Controls.Add(Me.GrayscaleRadio)
-        Me.OptionsPanel.Controls.Add(Me.MonochromeRadio)
         Me.OptionsPanel.Controls.Add(Me.ColorRadio)
         Me.OptionsPanel.Controls.Add(Me.ModeLabel)
         Me.OptionsPanel.Controls.Add(Me.AccentPanel)
@@ -150,31 +150,31 @@ Partial Class ResizerForm
         Me.OptionsPanel.Size = New System.Drawing.Size(648, 476)
         Me.OptionsPanel.TabIndex = 1
         '
+        'SepiaRadio
+        '
+        Me.SepiaRadio.AutoSize = True
+        Me.SepiaRadio.Enabled = False
+        Me.SepiaRadio.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SepiaRadio.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(120, Byte), Integer))
+        Me.SepiaRadio.Location = New System.Drawing.Point(571, 402)
+        Me.SepiaRadio.Name = "colorRb"
+        Me.SepiaRadio.Size = New System.Drawing.Size(57, 17)
+        Me.SepiaRadio.TabIndex = 117
+        Me.SepiaRadio.Text = "Color"
+        Me.SepiaRadio.UseVisualStyleBackColor = True
+        '
         'GrayscaleRadio
         '
         Me.GrayscaleRadio.AutoSize = True
         Me.GrayscaleRadio.Enabled = False
         Me.GrayscaleRadio.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GrayscaleRadio.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(120, Byte), Integer))
-        Me.GrayscaleRadio.Location = New System.Drawing.Point(571, 402)
-        Me.GrayscaleRadio.Name = "colorRb"
-        Me.GrayscaleRadio.Size = New System.Drawing.Size(57, 17)
-        Me.GrayscaleRadio.TabIndex = 117
-        Me.GrayscaleRadio.Text = "Color"
+        Me.GrayscaleRadio.Location = New System.Drawing.Point(461, 402)
+        Me.GrayscaleRadio.Name = "grayscaleRb"
+        Me.GrayscaleRadio.Size = New System.Drawing.Size(104, 17)
+        Me.GrayscaleRadio.TabIndex = 116
+        Me.GrayscaleRadio.Text = "Grayscale"
         Me.GrayscaleRadio.UseVisualStyleBackColor = True
-        '
-        'MonochromeRadio
-        '
-        Me.MonochromeRadio.AutoSize = True
-        Me.MonochromeRadio.Enabled = False
-        Me.MonochromeRadio.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.MonochromeRadio.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(120, Byte), Integer))
-        Me.MonochromeRadio.Location = New System.Drawing.Point(461, 402)
-        Me.MonochromeRadio.Name = "grayscaleRb"
-        Me.MonochromeRadio.Size = New System.Drawing.Size(104, 17)
-        Me.MonochromeRadio.TabIndex = 116
-        Me.MonochromeRadio.Text = "Grayscale"
-        Me.MonochromeRadio.UseVisualStyleBackColor = True
         '
         'ColorRadio
         '
@@ -350,7 +350,7 @@ Partial Class ResizerForm
         '
         Me.BottomPanel.BackColor = System.Drawing.Color.Lavender
         Me.BottomPanel.Controls.Add(Me.XlsRadio)
-        Me.BottomPanel.Controls.Add(Me.BitmapRadio)
+        Me.BottomPanel.Controls.Add(Me.XlsxRadio)
         Me.BottomPanel.Controls.Add(Me.FolderLink)
         Me.BottomPanel.Controls.Add(Me.ActionButton)
         Me.BottomPanel.Dock = System.Windows.Forms.DockStyle.Fill
@@ -373,20 +373,20 @@ Partial Class ResizerForm
         Me.XlsRadio.Text = "Use XLSX format"
         Me.XlsRadio.UseVisualStyleBackColor = False
         '
-        'BitmapRadio
+        'XlsxRadio
         '
-        Me.BitmapRadio.AutoSize = True
-        Me.BitmapRadio.BackColor = System.Drawing.Color.Transparent
-        Me.BitmapRadio.Checked = True
-        Me.BitmapRadio.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.BitmapRadio.ForeColor = System.Drawing.Color.White
-        Me.BitmapRadio.Location = New System.Drawing.Point(354, 22)
-        Me.BitmapRadio.Name = "xlsRb"
-        Me.BitmapRadio.Size = New System.Drawing.Size(109, 17)
-        Me.BitmapRadio.TabIndex = 102
-        Me.BitmapRadio.TabStop = True
-        Me.BitmapRadio.Text = "Use XLS format"
-        Me.BitmapRadio.UseVisualStyleBackColor = False
+        Me.XlsxRadio.AutoSize = True
+        Me.XlsxRadio.BackColor = System.Drawing.Color.Transparent
+        Me.XlsxRadio.Checked = True
+        Me.XlsxRadio.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.XlsxRadio.ForeColor = System.Drawing.Color.White
+        Me.XlsxRadio.Location = New System.Drawing.Point(354, 22)
+        Me.XlsxRadio.Name = "xlsRb"
+        Me.XlsxRadio.Size = New System.Drawing.Size(109, 17)
+        Me.XlsxRadio.TabIndex = 102
+        Me.XlsxRadio.TabStop = True
+        Me.XlsxRadio.Text = "Use XLS format"
+        Me.XlsxRadio.UseVisualStyleBackColor = False
         '
         'FolderLink
         '
@@ -623,8 +623,8 @@ Partial Class ResizerForm
     Friend WithEvents HelpSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents MailLink As System.Windows.Forms.Label
     Friend WithEvents XlsRadio As System.Windows.Forms.RadioButton
-    Friend WithEvents BitmapRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents XlsxRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents SepiaRadio As System.Windows.Forms.RadioButton
     Friend WithEvents GrayscaleRadio As System.Windows.Forms.RadioButton
-    Friend WithEvents MonochromeRadio As System.Windows.Forms.RadioButton
     Friend WithEvents ColorRadio As System.Windows.Forms.RadioButton
 End Class

@@ -111,8 +111,8 @@ Public Class ResizerForm
                 Me.SourcePicture.Refresh()
                 Me.ActionButton.Enabled = True
                 Me.ColorRadio.Enabled = True
-                Me.MonochromeRadio.Enabled = True
                 Me.GrayscaleRadio.Enabled = True
+                Me.SepiaRadio.Enabled = True
                 Me.OpenButton.Text = "Browse again..."
 
             Catch ex As Exception
@@ -123,8 +123,8 @@ Public Class ResizerForm
                 If Me.SourcePicture.Image Is Nothing Then
                     Me.ActionButton.Enabled = False
                     Me.ColorRadio.Enabled = False
-                    Me.MonochromeRadio.Enabled = False
                     Me.GrayscaleRadio.Enabled = False
+                    Me.SepiaRadio.Enabled = False
                 End If
                 Exit Sub
             End Try
@@ -833,10 +833,10 @@ Public Class ResizerForm
 
     ''' <summary>
     ''' Uses the same once-per-switch gating as the filter radios, keyed on _saveAsXlsx. XlsRadio
-    ''' selects .xls output and BitmapRadio selects .xlsx. The preview is redrawn because
+    ''' selects .xls output and XlsxRadio selects .xlsx. The preview is redrawn because
     ''' ApplyFilter output depends on the format.
     ''' </summary>
-    Private Sub FormatRadio_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles XlsRadio.CheckedChanged, BitmapRadio.CheckedChanged
+    Private Sub FormatRadio_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles XlsRadio.CheckedChanged, XlsxRadio.CheckedChanged
 
         If Me._saveAsXlsx Then
 
@@ -857,7 +857,7 @@ Public Class ResizerForm
 
         Else
 
-            If Me.BitmapRadio.Checked = True Then
+            If Me.XlsxRadio.Checked = True Then
                 Me._saveAsXlsx = True
                 Me._extension = ".xlsx"
                 If Not Me.SourcePicture.Image Is Nothing Then
@@ -872,10 +872,10 @@ Public Class ResizerForm
     ''' <summary>
     ''' Handles all three radios, and both the radio being checked and the one being cleared raise
     ''' CheckedChanged. Branching on the current flags leaves the second event nothing to change, so
-    ''' one switch redraws once. By the code, ColorRadio clears both tints, MonochromeRadio sets
-    ''' grayscale and GrayscaleRadio sets sepia.
+    ''' one switch redraws once. By the code, ColorRadio clears both tints, GrayscaleRadio sets
+    ''' grayscale and SepiaRadio sets sepia.
     ''' </summary>
-    Private Sub FilterRadio_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GrayscaleRadio.CheckedChanged, MonochromeRadio.CheckedChanged, ColorRadio.CheckedChanged
+    Private Sub FilterRadio_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SepiaRadio.CheckedChanged, GrayscaleRadio.CheckedChanged, ColorRadio.CheckedChanged
         If Me._grayscale Then
             If Me.ColorRadio.Checked = True Then
                 Me._grayscale = False
@@ -884,7 +884,7 @@ Public Class ResizerForm
                     Me.DrawResult(Me._colorCount)
                 End If
             End If
-            If Me.GrayscaleRadio.Checked = True Then
+            If Me.SepiaRadio.Checked = True Then
                 Me._grayscale = False
                 Me._sepia = True
                 If Not Me.SourcePicture.Image Is Nothing Then
@@ -900,7 +900,7 @@ Public Class ResizerForm
                         Me.DrawResult(Me._colorCount)
                     End If
                 End If
-                If Me.MonochromeRadio.Checked = True Then
+                If Me.GrayscaleRadio.Checked = True Then
                     Me._grayscale = True
                     Me._sepia = False
                     If Not Me.SourcePicture.Image Is Nothing Then
@@ -908,14 +908,14 @@ Public Class ResizerForm
                     End If
                 End If
             Else
-                If Me.MonochromeRadio.Checked = True Then
+                If Me.GrayscaleRadio.Checked = True Then
                     Me._grayscale = True
                     Me._sepia = False
                     If Not Me.SourcePicture.Image Is Nothing Then
                         Me.DrawResult(Me._colorCount)
                     End If
                 End If
-                If Me.GrayscaleRadio.Checked = True Then
+                If Me.SepiaRadio.Checked = True Then
                     Me._grayscale = False
                     Me._sepia = True
                     If Not Me.SourcePicture.Image Is Nothing Then

@@ -30,7 +30,7 @@ Public Class JobTests
             Assert.Equal("reduced file size would have been: 14 KB", Part(form, "FileSizeLabel").Text)
             Assert.Equal("(you are safe to use high color level for small bitmaps)", Part(form, "PixelCountLabel").Text)
             Assert.Equal(9, Part(form, "QualityTrackBar").Value)
-            For Each name As String In {"ActionButton", "ColorRadio", "MonochromeRadio", "GrayscaleRadio"}
+            For Each name As String In {"ActionButton", "ColorRadio", "GrayscaleRadio", "SepiaRadio"}
                 Assert.True(Part(form, name).Enabled, name)
             Next
         End Using
@@ -60,9 +60,9 @@ Public Class JobTests
     <Fact>
     Public Sub FilterRadiosTintThePreview()
         Using form As ResizerForm = Loaded(4, 3)
-            Part(form, "MonochromeRadio").Checked = True
-            Assert.Equal(Color.FromArgb(62, 62, 62), PreviewPixel(form))
             Part(form, "GrayscaleRadio").Checked = True
+            Assert.Equal(Color.FromArgb(62, 62, 62), PreviewPixel(form))
+            Part(form, "SepiaRadio").Checked = True
             Assert.Equal(Color.FromArgb(82, 73, 57), PreviewPixel(form))
             Part(form, "ColorRadio").Checked = True
             Assert.Equal(Color.FromArgb(100, 50, 20), PreviewPixel(form))
@@ -75,7 +75,7 @@ Public Class JobTests
             Assert.Equal({"XLSX (Excel 2007 / 2010) Format Selected"}, Answering(Sub() Part(form, "XlsRadio").Checked = True))
             Assert.Equal(".xls", Part(form, "_extension"))
             Assert.Equal(Color.FromArgb(96, 32, 0), PreviewPixel(form))
-            Part(form, "BitmapRadio").Checked = True
+            Part(form, "XlsxRadio").Checked = True
             Assert.Equal(".xlsx", Part(form, "_extension"))
             Assert.Equal(Color.FromArgb(100, 50, 20), PreviewPixel(form))
             Assert.Empty(Answering(Sub() Part(form, "XlsRadio").Checked = True))

@@ -40,11 +40,11 @@ Public Class RuleTests
     Public Sub ApplyFilterTintsAndReducesByFormat()
         Using form As ResizerForm = Shown()
             Assert.Equal(Color.FromArgb(100, 50, 20), Filtered(form))
-            Part(form, "GrayscaleRadio").Checked = True
+            Part(form, "SepiaRadio").Checked = True
             Assert.Equal(Color.FromArgb(82, 73, 57), Filtered(form))
             Answering(Sub() Part(form, "XlsRadio").Checked = True)
             Assert.Equal(Color.FromArgb(81, 72, 57), Filtered(form))
-            Part(form, "MonochromeRadio").Checked = True
+            Part(form, "GrayscaleRadio").Checked = True
             Assert.Equal(Color.FromArgb(62, 62, 62), Filtered(form))
             Part(form, "ColorRadio").Checked = True
             Assert.Equal(Color.FromArgb(96, 32, 0), Filtered(form))
@@ -58,7 +58,7 @@ Public Class RuleTests
             Dim paints As Integer = 0
             AddHandler CType(Part(form, "ResultPicture"), PictureBox).Paint, Sub() paints += 1
             ' The job's test takes the other three switches.
-            For Each change As Object() In {({"GrayscaleRadio", Color.FromArgb(82, 73, 57)}), ({"MonochromeRadio", Color.FromArgb(62, 62, 62)}),
+            For Each change As Object() In {({"SepiaRadio", Color.FromArgb(82, 73, 57)}), ({"GrayscaleRadio", Color.FromArgb(62, 62, 62)}),
                                             ({"ColorRadio", Color.FromArgb(100, 50, 20)})}
                 paints = 0
                 Part(form, change(0)).Checked = True
