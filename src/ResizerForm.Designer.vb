@@ -31,7 +31,7 @@ Partial Class ResizerForm
         Me.ColorRadio = New System.Windows.Forms.RadioButton
         Me.ModeLabel = New System.Windows.Forms.Label
         Me.AccentPanel = New System.Windows.Forms.Panel
-        Me.PixelCountLabel = New System.Windows.Forms.Label
+        Me.WaitingTimeLabel = New System.Windows.Forms.Label
         Me.FileSizeLabel = New System.Windows.Forms.Label
         Me.ExportProgress = New System.Windows.Forms.ProgressBar
         Me.QualityTrackBar = New System.Windows.Forms.TrackBar
@@ -132,7 +132,7 @@ Partial Class ResizerForm
         Me.OptionsPanel.Controls.Add(Me.ColorRadio)
         Me.OptionsPanel.Controls.Add(Me.ModeLabel)
         Me.OptionsPanel.Controls.Add(Me.AccentPanel)
-        Me.OptionsPanel.Controls.Add(Me.PixelCountLabel)
+        Me.OptionsPanel.Controls.Add(Me.WaitingTimeLabel)
         Me.OptionsPanel.Controls.Add(Me.FileSizeLabel)
         Me.OptionsPanel.Controls.Add(Me.ExportProgress)
         Me.OptionsPanel.Controls.Add(Me.QualityTrackBar)
@@ -215,21 +215,21 @@ Partial Class ResizerForm
         Me.AccentPanel.Size = New System.Drawing.Size(648, 5)
         Me.AccentPanel.TabIndex = 113
         '
-        'PixelCountLabel
+        'WaitingTimeLabel
         '
-        Me.PixelCountLabel.AutoEllipsis = True
-        Me.PixelCountLabel.BackColor = System.Drawing.Color.Lavender
-        Me.PixelCountLabel.Font = New System.Drawing.Font("Verdana", 8.0!)
-        Me.PixelCountLabel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(120, Byte), Integer))
-        Me.PixelCountLabel.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.PixelCountLabel.Location = New System.Drawing.Point(333, 444)
-        Me.PixelCountLabel.Name = "imageResample"
-        Me.PixelCountLabel.Size = New System.Drawing.Size(295, 18)
-        Me.PixelCountLabel.TabIndex = 112
-        Me.PixelCountLabel.Text = "(recommend using fewer colors for larger Excel files)"
-        Me.PixelCountLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
-        Me.PixelCountLabel.UseCompatibleTextRendering = True
-        Me.PixelCountLabel.Visible = False
+        Me.WaitingTimeLabel.AutoEllipsis = True
+        Me.WaitingTimeLabel.BackColor = System.Drawing.Color.Lavender
+        Me.WaitingTimeLabel.Font = New System.Drawing.Font("Verdana", 8.0!)
+        Me.WaitingTimeLabel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(68, Byte), Integer), CType(CType(120, Byte), Integer))
+        Me.WaitingTimeLabel.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.WaitingTimeLabel.Location = New System.Drawing.Point(333, 444)
+        Me.WaitingTimeLabel.Name = "imageResample"
+        Me.WaitingTimeLabel.Size = New System.Drawing.Size(295, 18)
+        Me.WaitingTimeLabel.TabIndex = 112
+        Me.WaitingTimeLabel.Text = "(recommend using fewer colors for larger Excel files)"
+        Me.WaitingTimeLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.WaitingTimeLabel.UseCompatibleTextRendering = True
+        Me.WaitingTimeLabel.Visible = False
         '
         'FileSizeLabel
         '
@@ -603,7 +603,7 @@ Partial Class ResizerForm
     Friend WithEvents ResultInfo As System.Windows.Forms.Label
     Friend WithEvents QualityTrackBar As System.Windows.Forms.TrackBar
     Friend WithEvents ExportProgress As System.Windows.Forms.ProgressBar
-    Friend WithEvents PixelCountLabel As System.Windows.Forms.Label
+    Friend WithEvents WaitingTimeLabel As System.Windows.Forms.Label
     Friend WithEvents FileSizeLabel As System.Windows.Forms.Label
     Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
     Friend WithEvents FileMenu As System.Windows.Forms.ToolStripMenuItem

@@ -360,12 +360,12 @@ Public Class ResizerForm
         End If
 
         If times = 1 Then
-            Me.PixelCountLabel.Text = "(you are safe to use high color level for small bitmaps)"
+            Me.WaitingTimeLabel.Text = "(you are safe to use high color level for small bitmaps)"
         Else
-            Me.PixelCountLabel.Text = "(" & Convert.ToInt32(times).ToString("#") & " times longer waiting time for cells coloring)"
+            Me.WaitingTimeLabel.Text = "(" & Convert.ToInt32(times).ToString("#") & " times longer waiting time for cells coloring)"
         End If
 
-        Me.PixelCountLabel.Visible = True
+        Me.WaitingTimeLabel.Visible = True
 
     End Sub
 

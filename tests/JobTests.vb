@@ -28,7 +28,7 @@ Public Class JobTests
             Assert.Equal("40 x 30 (1200 pixels)", Part(form, "SourceInfo").Text)
             Assert.Equal("40 x 30 (1200 pixels)", Part(form, "ResultInfo").Text)
             Assert.Equal("reduced file size would have been: 14 KB", Part(form, "FileSizeLabel").Text)
-            Assert.Equal("(you are safe to use high color level for small bitmaps)", Part(form, "PixelCountLabel").Text)
+            Assert.Equal("(you are safe to use high color level for small bitmaps)", Part(form, "WaitingTimeLabel").Text)
             Assert.Equal(9, Part(form, "QualityTrackBar").Value)
             For Each name As String In {"ActionButton", "ColorRadio", "GrayscaleRadio", "SepiaRadio"}
                 Assert.True(Part(form, name).Enabled, name)

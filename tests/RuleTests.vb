@@ -22,9 +22,9 @@ Public Class RuleTests
         Using form As ResizerForm = Loaded(400, 300)
             Assert.Equal("115 x 87 (10005 pixels)", Part(form, "ResultInfo").Text)
             Assert.Equal("reduced file size would have been: 117 KB", Part(form, "FileSizeLabel").Text)
-            Assert.Equal("(2 times longer waiting time for cells coloring)", Part(form, "PixelCountLabel").Text)
+            Assert.Equal("(2 times longer waiting time for cells coloring)", Part(form, "WaitingTimeLabel").Text)
             Part(form, "QualityTrackBar").Value = 0
-            Assert.Equal("(you are safe to use high color level for small bitmaps)", Part(form, "PixelCountLabel").Text)
+            Assert.Equal("(you are safe to use high color level for small bitmaps)", Part(form, "WaitingTimeLabel").Text)
         End Using
     End Sub
 
