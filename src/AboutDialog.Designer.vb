@@ -85,7 +85,7 @@ Partial Class AboutDialog
         '
         'LogoPictureBox
         '
-        Me.LogoPictureBox.Image = CType(AppResources.Logo, System.Drawing.Image)
+        Me.LogoPictureBox.Image = AppResources.Logo
         Me.LogoPictureBox.Location = New System.Drawing.Point(21, 20)
         Me.LogoPictureBox.Name = AppStrings.LogoPictureBoxName
         Me.LogoPictureBox.Size = New System.Drawing.Size(190, 180)

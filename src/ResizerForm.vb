@@ -362,7 +362,7 @@ Public Class ResizerForm
         If times = 1 Then
             Me.WaitingTimeLabel.Text = "(you are safe to use high color level for small bitmaps)"
         Else
-            Me.WaitingTimeLabel.Text = "(" & Convert.ToInt32(times).ToString("#") & " times longer waiting time for cells coloring)"
+            Me.WaitingTimeLabel.Text = "(" & times.ToString("#") & " times longer waiting time for cells coloring)"
         End If
 
         Me.WaitingTimeLabel.Visible = True
