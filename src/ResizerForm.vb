@@ -193,7 +193,7 @@ Public Class ResizerForm
     Private Sub QualityTrackBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles QualityTrackBar.ValueChanged
 
         '/** ********************************************************************************
-        '    subtitle: resampleTrackBar_ValueChanged
+        '    subtitle: QualityTrackBar_ValueChanged
         '    objective: assign the number of colors based on the value the slide is on
 
         If Me.SourcePicture.Image Is Nothing Then
@@ -307,7 +307,7 @@ Public Class ResizerForm
     Private Sub DrawResult(ByVal colors As Integer)
 
         '/** ********************************************************************************
-        '    subtitle: drawBitmapToPictureBox
+        '    subtitle: DrawResult
 
         Dim resized As Bitmap, srcbit As Bitmap
         Dim factor As Double
@@ -477,7 +477,7 @@ Public Class ResizerForm
     Private Sub ShowResultSize()
 
         '/** ********************************************************************************
-        '    subtitle: drawBitmapSize
+        '    subtitle: ShowResultSize
 
         Dim height As Integer, width As Integer, size As Integer
 
@@ -491,7 +491,7 @@ Public Class ResizerForm
     Private Function ArtFileExists(ByVal folderPath As String, ByVal fileNum As Integer) As Boolean
 
         '/** ********************************************************************************
-        '    subtitle: fileExists
+        '    subtitle: ArtFileExists
         '    purpose: function checks if file of that number exists
         '    parameters: Folder Location             [String]
         '                File number                 [Integer]
@@ -514,7 +514,7 @@ Public Class ResizerForm
     Private Function GetFreeFileName(ByVal BookPath As String) As String
 
         '/** ********************************************************************************
-        '    subtitle: checkFileName
+        '    subtitle: GetFreeFileName
 
         Dim fileIndex As Integer
 
@@ -538,7 +538,7 @@ Public Class ResizerForm
     Private Sub DrawAsExcelArt()
 
         '/** ********************************************************************************
-        '    subtitle: drawBitmapAsExcelArt
+        '    subtitle: DrawAsExcelArt
 
         Dim BookPath As String, fileName As String
         Dim pExcel As Excel.ApplicationClass 'Create Excel application instance
